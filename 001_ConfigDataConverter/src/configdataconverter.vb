@@ -341,7 +341,7 @@ Public Class ConfigDataConverter
 
             '# rest
             If (lNumbColumn < 64) Then
-                For indx As Integer = lNumbColumn - 1 To 63
+                For indx As Integer = lNumbColumn + 1 To 63
                     Dim lsepReplDataLen As ReplaceDataLen
                     lsepReplDataLen = New ReplaceDataLen()
                     lsepReplDataLen._CDia = 0
@@ -381,7 +381,7 @@ Public Class ConfigDataConverter
 
             '# rest
             If (lNumbColumn < 64) Then
-                For indx As Integer = lNumbColumn - 1 To 63
+                For indx As Integer = lNumbColumn To 63
                     Dim lDectivDataLen As DeactivDataLen
                     lDectivDataLen = New DeactivDataLen()
                     lDectivDataLen._CDia = 0
@@ -685,6 +685,7 @@ Public Class ConfigDataConverter
             lbwWriter.Write(mBusNodeConfig.BNKP._AckDiag)
             lbwWriter.Write(mBusNodeConfig.BNKP._StuffMode)
             lbwWriter.Write(mBusNodeConfig.BNKP._Padding)
+            lbResult = True
 
         ' #######################################################################
 
