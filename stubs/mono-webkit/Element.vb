@@ -25,7 +25,7 @@ Public Class Element
     End Function
 
     ' ------------------- not reached by the control's document path -------------------
-    Public Function AppendChild(child As IElement) As IElement Implements IElement.AppendChild
+    Public Overloads Function AppendChild(child As IElement) As IElement Implements IElement.AppendChild
         Throw New NotSupportedException()
     End Function
 
