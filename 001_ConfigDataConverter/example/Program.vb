@@ -21,6 +21,7 @@ Module Program
         Console.WriteLine("ErrMsg: " & lConverter.ErrMsg)
 
         Console.WriteLine("_ToFile: " & lConverter._ToFile(args(1)))
+        Console.WriteLine("ErrMsg: " & lConverter.ErrMsg)
     End Sub
 
 End Module

@@ -571,7 +571,7 @@ Public Class ConfigDataConverter
         Dim lbwWriter As BinaryWriter = Nothing
         Try
 
-            lsFile = New FileStream(pFileName, FileMode.OpenOrCreate, FileAccess.Write)
+            lsFile = New FileStream(pFileName, FileMode.Create, FileAccess.Write)
 
             '
             lbwWriter = New BinaryWriter(lsFile)
@@ -691,6 +691,7 @@ Public Class ConfigDataConverter
 
 
         Catch exe As Exception
+            mErrMsg = exe.Message
 
         Finally
 
@@ -706,6 +707,10 @@ Public Class ConfigDataConverter
             End If
 
         End Try
+        '# no partial image is left behind
+        If (Not lbResult) And (lsFile IsNot Nothing) Then
+            File.Delete(pFileName)
+        End If
 
         Return (lbResult)
     End Function

@@ -93,11 +93,17 @@ Public Class ConfigDataConverterTests
     End Sub
 
     <Fact>
-    Public Sub WritingToAFolderThatDoesNotExistFails()
+    Public Sub AFailedWriteIsReportedAndLeavesNoImage()
         Dim lConverter = _Read(_FullDocument)
         lConverter._ValidateData(0, 0, "0")
 
         Assert.False(lConverter._ToFile(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString(), "image.bin")))
+        Assert.NotEqual(String.Empty, lConverter.ErrMsg)
+
+        ' A record that was never validated has no Rep_ entries, so writing stops part way.
+        Dim lsImage As String = Path.GetTempFileName()
+        Assert.False(_Read(_FullDocument)._ToFile(lsImage))
+        Assert.False(File.Exists(lsImage))
     End Sub
 
 End Class

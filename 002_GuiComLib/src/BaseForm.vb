@@ -172,7 +172,7 @@ Public Class BaseForm
         lPen = New Pen(pColor, 2)
         lGr.DrawRectangle(lPen, New Rectangle(pControl.Location, pControl.Size))
         lPen.Dispose()
-        lGr = Nothing
+        lGr.Dispose()
     End Sub
 
     Protected Sub _ShowMessage(Optional pMessage As String = "Ready")
