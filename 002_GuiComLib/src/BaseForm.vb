@@ -24,7 +24,7 @@ Public Class BaseForm
     Private CurrentPosition As New Point
     Private MouseButton As MouseButtons = MouseButtons.None
 
-    Private Sub OnMouseDown(ByVal Sender As System.Object, ByVal e As _
+    Private Sub BaseForm_MouseDown(ByVal Sender As System.Object, ByVal e As _
     System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         'Record which button is held
         MouseButton = e.Button
@@ -34,7 +34,7 @@ Public Class BaseForm
         CurrentPosition.Y = e.Y
     End Sub
 
-    Private Sub OnMouseMove(ByVal Sender As System.Object, ByVal e As _
+    Private Sub BaseForm_MouseMove(ByVal Sender As System.Object, ByVal e As _
      System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         'Check which button is held and move the form accordingly.
         Select Case MouseButton
@@ -56,7 +56,7 @@ Public Class BaseForm
 
     End Sub
 
-    Private Sub OnMouseUp(ByVal Sender As System.Object, ByVal e As _
+    Private Sub BaseForm_MouseUp(ByVal Sender As System.Object, ByVal e As _
     System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         ' Clearing the button stops further moves from dragging the form after release.
         MouseButton = Windows.Forms.MouseButtons.None
@@ -109,15 +109,15 @@ Public Class BaseForm
     End Sub
 
     Private Sub _PnTitleBar_MouseDown(sender As Object, e As MouseEventArgs) Handles _PnTitleBar.MouseDown
-        OnMouseDown(sender, e)
+        BaseForm_MouseDown(sender, e)
     End Sub
 
     Private Sub _PnTitleBar_MouseUp(sender As Object, e As MouseEventArgs) Handles _PnTitleBar.MouseUp
-        OnMouseUp(sender, e)
+        BaseForm_MouseUp(sender, e)
     End Sub
 
     Private Sub _PnTitleBar_MouseMove(sender As Object, e As MouseEventArgs) Handles _PnTitleBar.MouseMove
-        OnMouseMove(sender, e)
+        BaseForm_MouseMove(sender, e)
     End Sub
 
     Private Sub _LbTitle_MouseDown(sender As Object, e As MouseEventArgs) Handles _LbTitle.MouseDown, _LbTitle.MouseDown
@@ -125,30 +125,30 @@ Public Class BaseForm
         ' in title-bar terms. A click at label X 10 with the label at X 34 is recorded as 44.
         Dim lMe As New MouseEventArgs(e.Button, e.Clicks, e.X + _LbTitle.Location.X, e.Y, e.Delta)
 
-        OnMouseDown(sender, lMe)
+        BaseForm_MouseDown(sender, lMe)
     End Sub
 
     Private Sub _LbTitle_MouseMove(sender As Object, e As MouseEventArgs) Handles _LbTitle.MouseMove
         Dim lMe As New MouseEventArgs(e.Button, e.Clicks, e.X + _LbTitle.Location.X, e.Y, e.Delta)
 
-        OnMouseMove(sender, lMe)
+        BaseForm_MouseMove(sender, lMe)
     End Sub
 
     Private Sub _LbTitle_MouseUp(sender As Object, e As MouseEventArgs) Handles _LbTitle.MouseUp
         Dim lMe As New MouseEventArgs(e.Button, e.Clicks, e.X + _LbTitle.Location.X, e.Y, e.Delta)
 
-        OnMouseUp(sender, lMe)
+        BaseForm_MouseUp(sender, lMe)
     End Sub
     Private Sub _PbApplIcon_MouseUp(sender As Object, e As MouseEventArgs) Handles _PbApplIcon.MouseUp
-        OnMouseUp(sender, e)
+        BaseForm_MouseUp(sender, e)
     End Sub
 
     Private Sub _PbApplIcon_MouseMove(sender As Object, e As MouseEventArgs) Handles _PbApplIcon.MouseMove
-        OnMouseMove(sender, e)
+        BaseForm_MouseMove(sender, e)
     End Sub
 
     Private Sub _PbApplIcon_MouseDown(sender As Object, e As MouseEventArgs) Handles _PbApplIcon.MouseDown
-        OnMouseDown(sender, e)
+        BaseForm_MouseDown(sender, e)
     End Sub
 
     Protected Overridable Sub _PbClose_Click(sender As Object, e As EventArgs) Handles _PbClose.Click
