@@ -120,7 +120,7 @@ Public Class BaseForm
         BaseForm_MouseMove(sender, e)
     End Sub
 
-    Private Sub _LbTitle_MouseDown(sender As Object, e As MouseEventArgs) Handles _LbTitle.MouseDown, _LbTitle.MouseDown
+    Private Sub _LbTitle_MouseDown(sender As Object, e As MouseEventArgs) Handles _LbTitle.MouseDown
         ' The label sits at Y 0 in the title bar, so only X needs shifting to keep the grab offset
         ' in title-bar terms. A click at label X 10 with the label at X 34 is recorded as 44.
         Dim lMe As New MouseEventArgs(e.Button, e.Clicks, e.X + _LbTitle.Location.X, e.Y, e.Delta)
