@@ -417,7 +417,7 @@ Public Class ConfigDataConverter
                 If (indx = 0) Then
                     lStorBranch._Nummbers = Byte.Parse(lNumBrunches(indx)) + 1
                     lStorBranch._Address = 0
-                    llAddr += CType(lStorBranch._Nummbers + 1, Byte)
+                    llAddr += lStorBranch._Nummbers + 1
                 Else
                     lStorBranch._Nummbers = Byte.Parse(lNumBrunches(indx))
                     If (lStorBranch._Nummbers = 0) Then
